@@ -601,6 +601,95 @@ Friend Class IDVServices
 
     End Function
 
+    Friend Function GetRecordFields(ByVal Context As String, ByVal Fields() As String, ByVal intR_ID As Integer) As Collection
+        'Context is the DB Table name
+        'Returns the values of the given fields of the record with this R_ID, in the order of Fields
+        Dim arrFieldValues As New Collection
+        strStatus = ""
+        Dim MyConnection As SqlCeConnection
+        Dim MyCommand As SqlCeCommand
+        Dim theSQL, connString As String
+
+        If Context = "" Then
+            strStatus = "ERR_Missing_Table_Name"
+            Return arrFieldValues
+        End If
+
+        theSQL = "select " & Join(Fields, ", ") & " from " & Context & " where R_ID=@R_ID"
+        Dim te As String = Getcon(xConn)
+        connString = strConn & te
+
+        MyConnection = New SqlCeConnection(connString)
+        MyCommand = New SqlCeCommand(theSQL, MyConnection)
+        MyCommand.Parameters.AddWithValue("@R_ID", intR_ID)
+
+        Try
+
+            MyConnection.Open()
+            Dim dataReader As SqlCeDataReader = MyCommand.ExecuteResultSet(ResultSetOptions.Scrollable)
+
+            If dataReader.HasRows Then
+                dataReader.Read()
+                For intField As Integer = 0 To Fields.Length - 1
+                    arrFieldValues.Add(dataReader.GetString(intField))
+                Next
+            Else
+                strStatus = "Record Not Found"
+            End If
+
+            dataReader.Close()
+
+        Catch ex As Exception
+            strStatus = ex.ToString
+
+        Finally
+            MyConnection.Close()
+            MyConnection = Nothing
+
+        End Try
+
+        Return arrFieldValues
+
+    End Function
+
+    Friend Sub UpdateRecordFields(ByVal Context As String, ByVal Fields() As String, ByVal Values() As String, ByVal intR_ID As Integer)
+        'Writes each value to its field (same position) in the record with this R_ID
+        strStatus = ""
+
+        Dim intCount As Integer = 0
+        Dim te As String = Getcon(xConn)
+        Dim connString As String = strConn & te
+        Dim strSet As String = ""
+
+        For Each strField As String In Fields
+            strSet = strSet & If(strSet = "", "", ", ") & strField & "=@" & strField
+        Next
+
+        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Update " & Context & " Set " & strSet & " where R_ID=@R_ID", New SqlCeConnection(connString))
+        For intField As Integer = 0 To Fields.Length - 1
+            MyCommand.Parameters.AddWithValue("@" & Fields(intField), Values(intField))
+        Next
+        MyCommand.Parameters.AddWithValue("@R_ID", intR_ID)
+
+        Try
+            MyCommand.Connection.Open()
+            intCount = MyCommand.ExecuteNonQuery()
+
+            If intCount > 0 Then
+                strStatus = "SUCCESS"
+            Else
+                strStatus = "Record Not Found"
+            End If
+
+        Catch ex As Exception
+            strStatus = ex.ToString
+        Finally
+            MyCommand.Connection.Close()
+            MyCommand = Nothing
+        End Try
+
+    End Sub
+
     Friend Function CheckDB(Optional ByVal bCreate As Boolean = True) As String
         Dim strRet As String = ""
 

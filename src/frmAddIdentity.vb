@@ -18,26 +18,8 @@ Public Class frmAddIdentity
         Dim strAddress As String = txtAddress.Text
 
         Dim strQuery As String = ""
-        'Make sure the address starts with something that makes sense.
-        If strURL <> "" Then
-            If Strings.Left(strURL.ToUpper, 4) <> "HTTP" And Strings.Left(strURL.ToUpper, 4) <> "FTP" And InStr(strURL, ":") = 0 And InStr(strURL, ".") > 0 And strURL.ToUpper <> "N/A" Then strURL = "http://" & strURL
-        End If
-
-        If strAccountType = "" Then
-            MsgBox("You must type or select an Account Type. This can be anything you want - usually a Web site name, company name or other entity where you have the account established.")
-            Exit Sub
-        End If
-
-        If strUID = "" Then
-            MsgBox("You must type something for the User ID field. This might be an E-mail Address, UserID or a Screen Name, depending on what was required when you created the account.")
-            Exit Sub
-        End If
-
-        If strPassword = "" Then
-            txtPassword.Text = "N/A"
-            MsgBox("You must type something into the Password field. We have placed ""N/A"" into this field for you. But if there is a password for this Identity, please correct it.")
-            Exit Sub
-        End If
+        strURL = CleanURL(strURL)
+        If Not CheckRequiredFields(strAccountType, strUID, txtPassword) Then Exit Sub
 
         If strNotes <> "" Then strNotes = Encrypt(strNotes)
         'Escape single apostrophes so the values stay inside their SQL literals.
@@ -57,6 +39,47 @@ Public Class frmAddIdentity
 
         objService = Nothing
 
+        ShowInVault(strAccountType, txtUID.Text)
+
+        txtNotes.Text = ""
+        txtPassword.Text = ""
+        cboAccountType.Text = ""
+        txtUID.Text = ""
+        txtURL.Text = ""
+        txtAddress.Text = ""
+
+        Me.Visible = False
+    End Sub
+
+
+    Friend Shared Function CleanURL(ByVal strURL As String) As String
+        'Make sure the address starts with something that makes sense.
+        If strURL <> "" Then
+            If Strings.Left(strURL.ToUpper, 4) <> "HTTP" And Strings.Left(strURL.ToUpper, 4) <> "FTP" And InStr(strURL, ":") = 0 And InStr(strURL, ".") > 0 And strURL.ToUpper <> "N/A" Then strURL = "http://" & strURL
+        End If
+        Return strURL
+    End Function
+
+    Friend Shared Function CheckRequiredFields(ByVal strAccountType As String, ByVal strUID As String, ByVal txtPassword As TextBox) As Boolean
+        If strAccountType = "" Then
+            MsgBox("You must type or select an Account Type. This can be anything you want - usually a Web site name, company name or other entity where you have the account established.")
+            Return False
+        End If
+
+        If strUID = "" Then
+            MsgBox("You must type something for the User ID field. This might be an E-mail Address, UserID or a Screen Name, depending on what was required when you created the account.")
+            Return False
+        End If
+
+        If txtPassword.Text = "" Then
+            txtPassword.Text = "N/A"
+            MsgBox("You must type something into the Password field. We have placed ""N/A"" into this field for you. But if there is a password for this Identity, please correct it.")
+            Return False
+        End If
+        Return True
+    End Function
+
+    Friend Shared Sub ShowInVault(ByVal strAccountType As String, ByVal strUID As String)
         frmIdentityManager.Visible = True
         frmIdentityManager.txtNotes.Text = ""
         frmIdentityManager.txtPassword.Text = ""
@@ -78,22 +101,12 @@ Public Class frmAddIdentity
         intCounter = -1
         For Each strItem In frmIdentityManager.lstUserIDs.Items
             intCounter += 1
-            If strItem.ToString = txtUID.Text Then
+            If strItem.ToString = strUID Then
                 frmIdentityManager.lstUserIDs.SelectedItem = frmIdentityManager.lstUserIDs.Items.Item(intCounter)
                 Exit For
             End If
         Next
-
-        txtNotes.Text = ""
-        txtPassword.Text = ""
-        cboAccountType.Text = ""
-        txtUID.Text = ""
-        txtURL.Text = ""
-        txtAddress.Text = ""
-
-        Me.Visible = False
     End Sub
-
 
     Private Sub frmAddIdentity_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If cboAccountType.Items.Count < 1 Then Call LoadAccountTypes()

@@ -51,6 +51,7 @@ Public Class frmPurchase
         Dim mSystemUUID As New IdentityVault.UniqueMachineID
         Try
             mSystemUUID.GetSystemUUID() 'gather UUID
+            sUUID = mSystemUUID.SystemUUID
             Select Case sUUID
                 Case "FFFFFFFF-FFFF-FFFF-FFFF-FFFFFFFFFFFF"
                     myLocalDBGUID = CheckDBForGUID()
