@@ -55,7 +55,7 @@ Public Class frmAddIdentity
     Friend Shared Function CleanURL(ByVal strURL As String) As String
         'Make sure the address starts with something that makes sense.
         If strURL <> "" Then
-            If Strings.Left(strURL.ToUpper, 4) <> "HTTP" And Strings.Left(strURL.ToUpper, 4) <> "FTP" And InStr(strURL, ":") = 0 And InStr(strURL, ".") > 0 And strURL.ToUpper <> "N/A" Then strURL = "http://" & strURL
+            If Strings.Left(strURL.ToUpper, 4) <> "HTTP" And Strings.Left(strURL.ToUpper, 3) <> "FTP" And InStr(strURL, ":") = 0 And InStr(strURL, ".") > 0 And strURL.ToUpper <> "N/A" Then strURL = "http://" & strURL
         End If
         Return strURL
     End Function

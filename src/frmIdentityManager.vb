@@ -355,7 +355,7 @@ Public Class frmIdentityManager
 
         'clean up the URL before saving it - add http if it is needed
         If strURL <> "" Then
-            If Not Strings.Left(strURL.ToUpper, 4) = "HTTP" And Not Strings.Left(strURL.ToUpper, 4) = "FTP" And InStr(strURL, ":") = 0 Then
+            If Not Strings.Left(strURL.ToUpper, 4) = "HTTP" And Not Strings.Left(strURL.ToUpper, 3) = "FTP" And InStr(strURL, ":") = 0 Then
                 If InStr(strURL, ".") > 0 And Not strURL.ToUpper = "N/A" Then
                     strURL = "http://" & strURL
                 End If

@@ -78,9 +78,13 @@ Friend Module Gui
         Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Identity Vault")
     End Function
 
-    Friend Sub FirstRun()
+    Friend Sub RemoveVault()
         Restart()
         If IO.Directory.Exists(VaultFolder()) Then IO.Directory.Delete(VaultFolder(), True)
+    End Sub
+
+    Friend Sub FirstRun()
+        RemoveVault()
         Forms.frmPIN.Show()
     End Sub
 
