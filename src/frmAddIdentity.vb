@@ -51,7 +51,6 @@ Public Class frmAddIdentity
         Me.Visible = False
     End Sub
 
-
     Friend Shared Function CleanURL(ByVal strURL As String) As String
         'Make sure the address starts with something that makes sense.
         If strURL <> "" Then
