@@ -6,7 +6,6 @@ Imports Mono.Data.Sqlite
 Namespace System.Data.SqlServerCe
 
     Public Enum ResultSetOptions
-        None = 0
         Scrollable = 2
     End Enum
 
