@@ -44,6 +44,7 @@ Public Class IDPWGenerator
 
       'reduce the size
       xPW1 = Left(xPW1, intLength - 2)
+      xdigit = Math.Min(xdigit, xPW1.Length)
 
       xPW2 = ""
 
@@ -56,11 +57,10 @@ Public Class IDPWGenerator
       'add alpha char
       xleft = xleft + xAlpha
 
-      ' When xdigit exceeds intLength - 2, the length here is negative and throws, leaving mstrPW
-      ' unchanged.
       xright = Right(xPW1, xPW1.Length - xdigit)
 
       xString = xleft + xright
+      xdigit2 = Math.Min(xdigit2, xString.Length)
 
       xPW2 = xSpecial + Right(xString, xdigit2)
       xleft = Left(xString, xString.Length - xdigit2)

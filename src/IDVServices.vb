@@ -350,6 +350,7 @@ Friend Class IDVServices
             Return Strings
 
         Catch ex As Exception
+            strStatus = "ERROR: " & ex.ToString
             Return Nothing
 
         Finally
@@ -764,6 +765,8 @@ Friend Class IDVServices
 
         Catch ex As Exception
             sRet = "ERROR - CheckDatabase-05: " & ex.ToString
+        Finally
+            ES.Dispose()
         End Try
 
         Return sRet

@@ -31,10 +31,12 @@ Public Class frmAddIdentity
                 Case "SUCCESS" 'Pass
                 Case Else
                     MsgBox("Error 2000: " & objService.Status.ToString)
+                    Exit Sub
             End Select
         Catch ex As Exception
             MsgBox("Error 2010: " & ex.ToString)
             objService = Nothing
+            Exit Sub
         End Try
 
         objService = Nothing
@@ -184,10 +186,10 @@ Public Class frmAddIdentity
                     lblUID.Text = "UserID:"
                 Case "FTP Sites"
                     lblUID.Text = "FTP Username:"
-                Case "ATM/Bank Card Accounts"
+                Case "ATM/Bank Accounts"
                     lblUID.Text = "ATM Card Number:"
                     lblPassowrd.Text = "PIN or Passcode:"
-                Case "Credit Card Accounts"
+                Case "Credit Cards"
                     lblUID.Text = "Credit Card Number"
                     lblPassowrd.Text = "Security Code (CVV Code)"
                     lblNotes.Text = "Name/address on card, notes, etc."

@@ -52,6 +52,7 @@ Public Class frmEditView
         objService.UpdateRecordFields(strIdentitiesTableName, strFields, {strAccountType, strUID, Encrypt(txtPassword.Text), strURL, strNotes, txtAddress.Text}, CInt(lblR_ID.Text))
         If objService.Status <> "SUCCESS" Then
             MsgBox("Error 3020: " & objService.Status)
+            Exit Sub
         End If
         objService = Nothing
 

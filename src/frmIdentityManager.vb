@@ -95,6 +95,7 @@ Public Class frmIdentityManager
         'AccountType is the name of the database field that has distinct values to
         'populate the Account Types List (cboAccountType).
 
+        If IsNothing(cboAccountType.SelectedItem) Then Exit Sub
         Try
             LoadIdentities(cboAccountType.SelectedItem.ToString)
 
@@ -267,7 +268,7 @@ Public Class frmIdentityManager
 
     Private Sub btnAddIdentity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddIdentity.Click
 
-        Pin_Mismatch_Check()
+        If Pin_Mismatch_Check() Then Exit Sub
         lblUIMessage.Text = ""
         frmAddIdentity.LoadAccountTypes()
         If cboAccountType.Text <> "" Then
@@ -289,7 +290,7 @@ Public Class frmIdentityManager
         Dim strUnUIMessageUnUID As String = ""
         Dim intNewIndex As Integer = 0
 
-        Pin_Mismatch_Check()
+        If Pin_Mismatch_Check() Then Exit Sub
 
         'Instatiate new class instance
         Dim IDV As New IDVServices
@@ -337,7 +338,7 @@ Public Class frmIdentityManager
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
-        Pin_Mismatch_Check()
+        If Pin_Mismatch_Check() Then Exit Sub
 
         'Updates only the password and notes fields of a record based on matching the UserID
         'to the user's selection from it's own list.
@@ -385,12 +386,13 @@ Public Class frmIdentityManager
                 strResult = UpdateRecord(strAccountType, strUID, strPassword, strURL, strNotes)
             End If
         Catch ex As System.Exception
+            strResult = "ERROR 1070" & vbCrLf & ex.ToString
         End Try
 
         If strResult = "OK" Then
             strResult = "The record was updated successfully."
         Else
-            strResult = "Please click ""Edit Selected"" to update the UserID."
+            strResult = "The record was not updated: " & strResult
 
         End If
 
@@ -401,7 +403,7 @@ Public Class frmIdentityManager
 
     End Sub
 
-    Private Sub Pin_Mismatch_Check()
+    Private Function Pin_Mismatch_Check() As Boolean
 
         Dim strUpdatePIN As String = ""
         Dim strInternalPIN As String = ""
@@ -417,7 +419,7 @@ Public Class frmIdentityManager
         Select Case strStatus
             Case "ERROR"
                 MsgBox("ERROR 1060" & vbNewLine & IDV.Status)
-                Exit Sub
+                Return False
             Case Else
                 strInternalPIN = Decrypt(CStr(IDV.Status))
         End Select
@@ -427,10 +429,12 @@ Public Class frmIdentityManager
         If strInternalPIN <> strUpdatePIN Then
             MsgBox(Pin_Mismatch_Message & " The program will now exit.", , "PIN MISMATCH!")
             Application.Exit()
+            Return True
         End If
         IDV = Nothing
+        Return False
 
-    End Sub
+    End Function
     Private Function UpdateRecordWithNewUID(ByVal strAccountType As String, ByVal strOldUID As String, ByVal strNewUID As String, ByVal strPassword As String, ByVal strURL As String, ByVal strNotes As String) As String
 
         'Code to update a record of a UUID (like the database primary key). This is specifically for the Password Manager form
@@ -456,6 +460,7 @@ Public Class frmIdentityManager
         'Note that just using the R_ID, UpdateRecord can be used to write the entire record.
         Try
             IDV.UpdateRecordWithNewUID(strIdentitiesTableName, "UID='" & SqlText(strNewUID) & "', Password='" & SqlText(Encrypt(strPassword)) & "', URL='" & SqlText(strURL) & "', Notes='" & SqlText(strNotes) & "'", intR_ID)
+            If IDV.Status <> "SUCCESS" Then strResult = "ERROR 1070" & vbCrLf & IDV.Status
         Catch ex As Exception
             strResult = "ERROR 1070" & vbCrLf & ex.ToString
 
@@ -484,6 +489,7 @@ Public Class frmIdentityManager
         'Update the record matching the account type and UserID
         Try
             IDV.UpdateRecord(strIdentitiesTableName, "Password='" & SqlText(Encrypt(strPassword)) & "', URL='" & SqlText(strURL) & "', Notes='" & SqlText(strNotes) & "'", "AccountType='" & SqlText(strAccountType) & "' AND UID='" & SqlText(strUID) & "'")
+            If IDV.Status <> "SUCCESS" Then strResult = "ERROR 1070" & vbCrLf & IDV.Status
         Catch ex As Exception
             strResult = "ERROR 1070" & vbCrLf & ex.ToString
         End Try
@@ -515,7 +521,7 @@ Public Class frmIdentityManager
         Dim intR_ID As Integer
 
         'Check the PIN code
-        Pin_Mismatch_Check()
+        If Pin_Mismatch_Check() Then Exit Sub
 
         lblUIMessage.Text = ""
 
@@ -556,7 +562,7 @@ Public Class frmIdentityManager
 
     Private Sub btnPINSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPINSetup.Click
 
-        Pin_Mismatch_Check()
+        If Pin_Mismatch_Check() Then Exit Sub
 
         'This opens the frmPIN form, sets it's text property to Set New PIN, and calls the ChangePIN Sub
         frmPIN.Visible = True

@@ -40,9 +40,11 @@ Public Class frmPIN
                 Exit Sub
             Case "ERROR"
                 MsgBox("A critical error has occurred (50): " & objIDVS.Status & vbCrLf & vbCrLf & "Please send this message to support@samplesoft.example and ask for help to solve it.", , "CRITICAL ERROR 50")
+                Application.Exit()
                 Exit Sub
             Case Else
                 MsgBox("A critical error has occurred (60): " & strStatus & vbCrLf & vbCrLf & "Please send this message to support@samplesoft.example and ask for help to solve it.", , "CRITICAL ERROR 60")
+                Application.Exit()
                 Exit Sub
         End Select
 
@@ -56,6 +58,7 @@ Public Class frmPIN
                 Select Case strResults
                     Case "ERROR"
                         MsgBox("A critical error has occurred (70): " & objIDVS.Status & vbCrLf & vbCrLf & "Please send this message to support@samplesoft.example and ask for help to solve it.", , "CRITICAL ERROR 70")
+                        Application.Exit()
                         Exit Sub
                     Case ""
                         'If a PIN doesn't exist then call New subroutine to discover it
@@ -78,10 +81,12 @@ Public Class frmPIN
                         SetupForm(False)
                     Case Else
                         MsgBox("A critical error has occurred (80): " & strStatus & vbCrLf & vbCrLf & "Please send this message to support@samplesoft.example and ask for help to solve it.", , "CRITICAL ERROR 80")
+                        Application.Exit()
                         Exit Sub
                 End Select
             Case Else
                 MsgBox("A critical error has occurred (90): " & strStatus & vbCrLf & vbCrLf & "Please send this message to support@samplesoft.example and ask for help to solve it.", , "CRITICAL ERROR 90")
+                Application.Exit()
         End Select
         objIDVS = Nothing
 

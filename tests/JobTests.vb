@@ -144,6 +144,15 @@ Public Class JobTests
         Assert.Equal("bob", Forms.frmIdentityManager.lstUserIDs.SelectedItem)
         Forms.frmIdentityManager.btnAddIdentity.PerformClick()
         Assert.Contains("Shop", Forms.frmAddIdentity.cboAccountType.Items.Cast(Of String))
+
+        'A failed insert keeps the form open with what was typed
+        Forms.frmAddIdentity.cboAccountType.Text = "Shop"
+        Forms.frmAddIdentity.txtUID.Text = "cid"
+        Forms.frmAddIdentity.txtPassword.Text = "pw"
+        Assert.Equal("SUCCESS", New IDVServices().DropTable("Identities"))
+        Assert.StartsWith("Error 2000: ", Messages(AddressOf Forms.frmAddIdentity.btnSave.PerformClick).Single())
+        Assert.True(Forms.frmAddIdentity.Visible)
+        Assert.Equal("cid", Forms.frmAddIdentity.txtUID.Text)
     End Sub
 
     <Fact>
@@ -155,6 +164,11 @@ Public Class JobTests
         Forms.frmAddIdentity.btnGeneratePW.PerformClick()
         Assert.Equal(12, strFirst.Length)
         Assert.NotEqual(strFirst, Forms.frmAddIdentity.txtPassword.Text)
+        For intRun As Integer = 1 To 50
+            Dim objGenerator As New IDPWGenerator
+            objGenerator.GeneratePassword(8)
+            Assert.Equal(8, CStr(objGenerator.Password).Length)
+        Next
     End Sub
 
     <Fact>
@@ -272,8 +286,10 @@ Public Class JobTests
             Forms.frmIdentityManager.txtPassword.Text = "edited"
             strPIN = New Agent.Symmetric().EncodeSYM("1-2-3-4-5-6-7-8", RSAKey)
             Dim texts As List(Of String) = Messages(AddressOf CType(Forms.frmIdentityManager.Controls.Find(strButton, True)(0), Button).PerformClick)
-            Assert.Equal(Pin_Mismatch_Message & " The program will now exit.", texts.First())
+            Assert.Equal(Pin_Mismatch_Message & " The program will now exit.", texts.Single())
             Assert.True(ExitRequested, strButton)
+            Assert.Equal("pw", Decrypt(StoredIdentity("Bank", "hal")("Password")))
+            Assert.False(Forms.frmAddIdentity.Visible Or Forms.frmEditView.Visible Or Forms.frmPIN.Visible, strButton)
         Next
     End Sub
 

@@ -32,6 +32,7 @@ Namespace System.Data.SqlServerCe
     End Module
 
     Public Class SqlCeEngine
+        Implements IDisposable
         Private ReadOnly mstrFile As String
 
         Public Sub New(ByVal connectionString As String)
@@ -43,6 +44,10 @@ Namespace System.Data.SqlServerCe
                 Throw New IO.IOException("The database file already exists: " & mstrFile)
             End If
             SqliteConnection.CreateFile(mstrFile)
+        End Sub
+
+        'The engine keeps no file open between calls, so there is nothing to release
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
