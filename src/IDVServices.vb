@@ -8,7 +8,7 @@ Friend Class IDVServices
     Private strDataDirectory As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Identity Vault"
     Private strStatus As String = ""
 
-    Public ReadOnly Property Status()
+    Public ReadOnly Property Status() As String
         Get
             Return strStatus
         End Get

@@ -27,10 +27,10 @@ Public Class frmAddIdentity
         Dim objService As New IDVServices
         Try
             objService.InsertRecord(strQuery)
-            Select Case objService.Status.ToString.ToUpper
+            Select Case objService.Status.ToUpper
                 Case "SUCCESS" 'Pass
                 Case Else
-                    MsgBox("Error 2000: " & objService.Status.ToString)
+                    MsgBox("Error 2000: " & objService.Status)
                     Exit Sub
             End Select
         Catch ex As Exception

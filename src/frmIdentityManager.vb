@@ -414,14 +414,14 @@ Public Class frmIdentityManager
 
         'Recall the encrypted Pin stored in the database
         IDV.GetEncryptedPIN()
-        Dim strStatus As String = Strings.Left(CStr(IDV.Status), 5)
+        Dim strStatus As String = Strings.Left(IDV.Status, 5)
 
         Select Case strStatus
             Case "ERROR"
                 MsgBox("ERROR 1060" & vbNewLine & IDV.Status)
                 Return False
             Case Else
-                strInternalPIN = Decrypt(CStr(IDV.Status))
+                strInternalPIN = Decrypt(IDV.Status)
         End Select
 
         'decrypt the PIN in the global variable

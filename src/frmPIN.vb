@@ -793,8 +793,8 @@ Public Class frmPIN
                     strInsertion = "INSERT INTO " & strLoginsTableName & "([PIN]) VALUES ('" & strPIN & "');"
                     Try
                         objIDVS.InsertRecord(strInsertion) 'Write Encrypted PIN to Logins Table.
-                        If objIDVS.Status.ToString().ToUpper() <> "SUCCESS" Then
-                            strResults = strResults & vbCrLf & vbCrLf & "Error 220: " & objIDVS.Status.ToString()
+                        If objIDVS.Status.ToUpper() <> "SUCCESS" Then
+                            strResults = strResults & vbCrLf & vbCrLf & "Error 220: " & objIDVS.Status
                         End If
                     Catch ex As Exception
                         strResults = strResults & vbCrLf & vbCrLf & "Error 230: " & ex.ToString
@@ -807,8 +807,8 @@ Public Class frmPIN
                     strInsertion = "INSERT INTO " & strLoginsTableName & "([PIN]) VALUES ('" & strPIN & "');"
                     Try
                         objIDVS.InsertRecord(strInsertion) 'Write Encrypted PIN to Logins Table.
-                        If objIDVS.Status.ToString().ToUpper() <> "SUCCESS" Then
-                            strResults = strResults & vbCrLf & vbCrLf & "Error 240: " & objIDVS.Status.ToString()
+                        If objIDVS.Status.ToUpper() <> "SUCCESS" Then
+                            strResults = strResults & vbCrLf & vbCrLf & "Error 240: " & objIDVS.Status
                         End If
                     Catch ex As Exception
                         strResults = strResults & vbCrLf & vbCrLf & "Error 250: " & ex.ToString
@@ -826,8 +826,8 @@ Public Class frmPIN
                         strInsertion = "INSERT INTO " & strLoginsTableName & "([PIN]) VALUES ('" & strPIN & "');"
                         Try
                             objIDVS.InsertRecord(strInsertion) 'Write Encrypted PIN to Logins Table.
-                            If objIDVS.Status.ToString().ToUpper() <> "SUCCESS" Then
-                                strResults = strResults & vbCrLf & vbCrLf & "Error 260: " & objIDVS.Status.ToString()
+                            If objIDVS.Status.ToUpper() <> "SUCCESS" Then
+                                strResults = strResults & vbCrLf & vbCrLf & "Error 260: " & objIDVS.Status
                             End If
                         Catch ex As Exception
                             strResults = strResults & vbCrLf & vbCrLf & "Error 270: " & ex.ToString
