@@ -19,7 +19,6 @@ Friend Class IDVServices
         Dim MyConnection As SqlCeConnection
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
-        Dim strColumnValue As String = ""
 
         theSQL = "select PIN from logins"
 
@@ -89,13 +88,13 @@ Friend Class IDVServices
     End Sub
 
     'Uses ACL Notation
-    Friend Sub InsertRecord(ByVal QMoniker As String)
-        'QM will be an 'insert' command
+    Friend Sub InsertRecord(ByVal strInsertSQL As String)
+        'strInsertSQL will be an 'insert' command
 
         Dim te As String = Getcon(xConn)
         Dim connString As String = strConn & te
 
-        Dim MyCommand As SqlCeCommand = New SqlCeCommand(QMoniker, New SqlCeConnection(connString))
+        Dim MyCommand As SqlCeCommand = New SqlCeCommand(strInsertSQL, New SqlCeConnection(connString))
 
         strStatus = ""
 
@@ -112,14 +111,14 @@ Friend Class IDVServices
 
     End Sub
 
-    Friend Sub UpdateRecordWithNewUID(ByVal Tablename As String, ByVal NameValuePairsToUpdate As String, ByVal intR_ID As Integer)
+    Friend Sub UpdateRecordWithNewUID(ByVal strTableName As String, ByVal strNameValuePairs As String, ByVal intR_ID As Integer)
         strStatus = ""
 
         Dim xSql As String
         Dim te As String = Getcon(xConn)
         Dim connString As String = strConn & te
 
-        xSql = "Update " & Tablename & " Set " & NameValuePairsToUpdate & " where R_ID='" & intR_ID & "'"
+        xSql = "Update " & strTableName & " Set " & strNameValuePairs & " where R_ID='" & intR_ID & "'"
 
         Dim MyCommand As SqlCeCommand = New SqlCeCommand(xSql, New SqlCeConnection(connString))
 
@@ -136,12 +135,12 @@ Friend Class IDVServices
 
     End Sub
 
-    Friend Sub UpdateRecord(ByVal Context As String, ByVal NVPSpec As String, ByVal PArg As String)
+    Friend Sub UpdateRecord(ByVal strTableName As String, ByVal strNameValuePairs As String, ByVal strWhere As String)
         strStatus = ""
 
         Dim te As String = Getcon(xConn)
         Dim connString As String = strConn & te
-        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Update " & Context & " Set " & NVPSpec & " where " & PArg, New SqlCeConnection(connString))
+        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Update " & strTableName & " Set " & strNameValuePairs & " where " & strWhere, New SqlCeConnection(connString))
 
         Try
             MyCommand.Connection.Open()
@@ -156,9 +155,8 @@ Friend Class IDVServices
 
     End Sub
 
-    Friend Sub DeleteRecord(ByVal Context As String, ByVal PArg As String)
+    Friend Sub DeleteRecord(ByVal strTableName As String, ByVal strWhere As String)
 
-        Dim strE As String = ""
         Dim intCount As Integer = 0
         Dim connString As String
         Dim te As String
@@ -168,7 +166,7 @@ Friend Class IDVServices
 
         connString = strConn & te
 
-        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Delete from " & Context & " where " & PArg, New SqlCeConnection(connString))
+        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Delete from " & strTableName & " where " & strWhere, New SqlCeConnection(connString))
 
         Try
 
@@ -190,7 +188,7 @@ Friend Class IDVServices
 
     End Sub
 
-    Friend Function NewTable(ByVal Context As String, ByVal strACLMoniker As String) As String
+    Friend Function NewTable(ByVal strTableName As String, ByVal strFieldList As String) As String
         strStatus = ""
 
         Dim MyCommand As SqlCeCommand
@@ -206,7 +204,7 @@ Friend Class IDVServices
 
 
         Dim blnFlag As Boolean = False
-        strCreate = "CREATE TABLE " & Context & "(" & strACLMoniker & ")"
+        strCreate = "CREATE TABLE " & strTableName & "(" & strFieldList & ")"
 
         MyCommand = New SqlCeCommand(strCreate, connection)
 
@@ -220,7 +218,6 @@ Friend Class IDVServices
                 strE = "ERROR"
             End If
         Catch ex As Exception
-            blnFlag = False
             strStatus = "ERR_NewTable: " & ex.ToString
             strE = "ERROR"
         Finally
@@ -231,7 +228,7 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function CheckTable(ByVal Context As String) As String
+    Friend Function CheckTable(ByVal strTableName As String) As String
         strStatus = ""
 
         Dim MyConnection As SqlCeConnection
@@ -246,7 +243,7 @@ Friend Class IDVServices
 
         MyConnection = New SqlCeConnection(connString)
         MyCommand = New SqlCeCommand(strSQL, MyConnection)
-        MyCommand.Parameters.AddWithValue("@TableName", If(Context, ""))
+        MyCommand.Parameters.AddWithValue("@TableName", If(strTableName, ""))
 
         Try
 
@@ -275,7 +272,7 @@ Friend Class IDVServices
 
         Dim MyCommand As SqlCeCommand
         Dim connString As String
-        Dim strCreate As String
+        Dim strDrop As String
         Dim strE As String = ""
 
         Dim te As String = Getcon(xConn)
@@ -284,8 +281,8 @@ Friend Class IDVServices
         Dim connection As SqlCeConnection = New SqlCeConnection(connString)
 
         Dim blnFlag As Boolean = False
-        strCreate = "DROP TABLE " & strTableName
-        MyCommand = New SqlCeCommand(strCreate, connection)
+        strDrop = "DROP TABLE " & strTableName
+        MyCommand = New SqlCeCommand(strDrop, connection)
 
         Try
             connection.Open()
@@ -296,7 +293,6 @@ Friend Class IDVServices
                 strE = "ERR_DropTable: SQL Returned FALSE - Table was not dropped."
             End If
         Catch ex As Exception
-            blnFlag = False
             strE = "ERR_DropTable: " & ex.ToString
         Finally
             connection.Close()
@@ -306,26 +302,23 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetStringCollection(ByVal Context As String, ByVal CIndex As Integer) As Collection
+    Friend Function GetStringCollection(ByVal strTableName As String, ByVal intColumnIndex As Integer) As Collection
         strStatus = ""
 
         Dim MyConnection As SqlCeConnection
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
-        Dim strFieldValue As String = ""
 
         'This function returns a collection of string values 
         'Column Index (zero - based) is what we need (a Context-Based collection model (XS) of values should be used to make this obsolete)
-        'Context is the name of the DB Table
         Dim Strings As New Collection
 
-        If Context = "" Then
+        If strTableName = "" Then
             Return Nothing
         End If
 
-        theSQL = "select * from " & Context
+        theSQL = "select * from " & strTableName
 
-        Dim MonikerList As String = ""
         Dim te As String = Getcon(xConn)
         connString = strConn & te
 
@@ -340,8 +333,7 @@ Friend Class IDVServices
             If dataReader.HasRows Then
 
                 While dataReader.Read()
-                    strFieldValue = dataReader.GetString(CIndex)
-                    Strings.Add(strFieldValue)
+                    Strings.Add(dataReader.GetString(intColumnIndex))
                 End While
 
             End If
@@ -360,22 +352,21 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetStringValue(ByVal Context As String, ByVal FMoniker As String, ByVal PSpec As String) As String
+    Friend Function GetStringValue(ByVal strTableName As String, ByVal strFieldName As String, ByVal strWhere As String) As String
         strStatus = ""
 
         Dim MyConnection As SqlCeConnection
         Dim MyCommand As SqlCeCommand
-        Dim theSQL, MQ, connString As String
+        Dim theSQL, connString As String
         Dim strFieldValue As String = ""
 
-        If Context = "" Then
+        If strTableName = "" Then
             strStatus = "ERR_Missing_Table_Name"
             Return "ERROR"
         End If
 
-        theSQL = "select " & FMoniker & " from " & Context & " where " & PSpec
+        theSQL = "select " & strFieldName & " from " & strTableName & " where " & strWhere
 
-        MQ = ""
         Dim te As String = Getcon(xConn)
         connString = strConn & te
         MyConnection = New SqlCeConnection(connString)
@@ -407,9 +398,9 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetR_ID(ByVal Context As String, ByVal PArg As String) As Integer
+    Friend Function GetR_ID(ByVal strTableName As String, ByVal strWhere As String) As Integer
         strStatus = ""
-        If Context = "" Then
+        If strTableName = "" Then
             strStatus = "ERR_Missing_Table_Name"
             Return 0
         End If
@@ -418,8 +409,7 @@ Friend Class IDVServices
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
         Dim R_id As Integer
-        theSQL = "select R_ID from " & Context & " where " & PArg
-        Dim strColumnValue As String = ""
+        theSQL = "select R_ID from " & strTableName & " where " & strWhere
         Dim te As String = Getcon(xConn)
         connString = strConn & te
 
@@ -452,9 +442,7 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetFieldValues(ByVal Context As String, ByVal FMoniker As String, ByVal PSpec As String) As Collection
-        'Context is the DB Table name
-
+    Friend Function GetFieldValues(ByVal strTableName As String, ByVal strFieldName As String, ByVal strWhere As String) As Collection
         Dim arrFieldValues As New Collection
         'Return value will be a collection of string values
         'This function grabs values from the DB and stores them into a collection
@@ -462,14 +450,12 @@ Friend Class IDVServices
         Dim MyConnection As SqlCeConnection
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
-        Dim MQ As String = ""
 
-        If Context = "" Then
+        If strTableName = "" Then
             Return Nothing
         End If
 
-        theSQL = "select " & FMoniker & " from " & Context & " where " & PSpec
-        Dim strColumnValue As String = ""
+        theSQL = "select " & strFieldName & " from " & strTableName & " where " & strWhere
         Dim te As String = Getcon(xConn)
         connString = strConn & te
 
@@ -502,9 +488,7 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetDistinctFieldValues(ByVal Context As String, ByVal FMoniker As String, ByVal PSpec As String) As Collection
-        'Context is the DB Table name
-
+    Friend Function GetDistinctFieldValues(ByVal strTableName As String, ByVal strFieldName As String, ByVal strWhere As String) As Collection
         Dim arrFieldValues As New Collection
         'Return value will be a collection of string values
         'This function grabs values from the DB and stores them into a collection
@@ -512,14 +496,12 @@ Friend Class IDVServices
         Dim MyConnection As SqlCeConnection
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
-        Dim MQ As String = ""
 
-        If Context = "" Then
+        If strTableName = "" Then
             Return Nothing
         End If
 
-        theSQL = "SELECT DISTINCT " & FMoniker & " FROM " & Context & " WHERE " & PSpec
-        Dim strColumnValue As String = ""
+        theSQL = "SELECT DISTINCT " & strFieldName & " FROM " & strTableName & " WHERE " & strWhere
         Dim te As String = Getcon(xConn)
         connString = strConn & te
 
@@ -552,9 +534,7 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetDistinctRows(ByVal Context As String, ByVal FMoniker As String) As Collection
-        'Context is the DB Table name
-
+    Friend Function GetDistinctRows(ByVal strTableName As String, ByVal strFieldName As String) As Collection
         Dim arrFieldValues As New Collection
         'Return value will be a collection of string values
         'This function grabs values from the DB and stores them into a collection
@@ -562,14 +542,12 @@ Friend Class IDVServices
         Dim MyConnection As SqlCeConnection
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
-        Dim MQ As String = ""
 
-        If Context = "" Then
+        If strTableName = "" Then
             Return Nothing
         End If
 
-        theSQL = "Select DISTINCT " & FMoniker & " from " & Context
-        Dim strColumnValue As String = ""
+        theSQL = "Select DISTINCT " & strFieldName & " from " & strTableName
         Dim te As String = Getcon(xConn)
         connString = strConn & te
 
@@ -602,8 +580,7 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Function GetRecordFields(ByVal Context As String, ByVal Fields() As String, ByVal intR_ID As Integer) As Collection
-        'Context is the DB Table name
+    Friend Function GetRecordFields(ByVal strTableName As String, ByVal Fields() As String, ByVal intR_ID As Integer) As Collection
         'Returns the values of the given fields of the record with this R_ID, in the order of Fields
         Dim arrFieldValues As New Collection
         strStatus = ""
@@ -611,12 +588,12 @@ Friend Class IDVServices
         Dim MyCommand As SqlCeCommand
         Dim theSQL, connString As String
 
-        If Context = "" Then
+        If strTableName = "" Then
             strStatus = "ERR_Missing_Table_Name"
             Return arrFieldValues
         End If
 
-        theSQL = "select " & Join(Fields, ", ") & " from " & Context & " where R_ID=@R_ID"
+        theSQL = "select " & Join(Fields, ", ") & " from " & strTableName & " where R_ID=@R_ID"
         Dim te As String = Getcon(xConn)
         connString = strConn & te
 
@@ -653,7 +630,7 @@ Friend Class IDVServices
 
     End Function
 
-    Friend Sub UpdateRecordFields(ByVal Context As String, ByVal Fields() As String, ByVal Values() As String, ByVal intR_ID As Integer)
+    Friend Sub UpdateRecordFields(ByVal strTableName As String, ByVal Fields() As String, ByVal Values() As String, ByVal intR_ID As Integer)
         'Writes each value to its field (same position) in the record with this R_ID
         strStatus = ""
 
@@ -666,7 +643,7 @@ Friend Class IDVServices
             strSet = strSet & If(strSet = "", "", ", ") & strField & "=@" & strField
         Next
 
-        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Update " & Context & " Set " & strSet & " where R_ID=@R_ID", New SqlCeConnection(connString))
+        Dim MyCommand As SqlCeCommand = New SqlCeCommand("Update " & strTableName & " Set " & strSet & " where R_ID=@R_ID", New SqlCeConnection(connString))
         For intField As Integer = 0 To Fields.Length - 1
             MyCommand.Parameters.AddWithValue("@" & Fields(intField), Values(intField))
         Next
@@ -743,8 +720,7 @@ Friend Class IDVServices
                 If bCreate Then
                     Try
                         'Create the DataDirectory / Path
-                        Dim di As System.IO.DirectoryInfo
-                        di = System.IO.Directory.CreateDirectory(strDataDirectory)
+                        System.IO.Directory.CreateDirectory(strDataDirectory)
                     Catch ex As Exception
                         sRet = "ERROR - CheckDatabase-03: " & ex.ToString
                         strStatus = "ERROR - CheckDatabase-03: " & ex.ToString
