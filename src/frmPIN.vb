@@ -1,7 +1,6 @@
-Imports System.Math
 Imports IdentityVault.Agent
 Public Class frmPIN
-    Private colSum As Collection
+    Private colPINSequence As Collection
     Private bPINSetupMode As Boolean
     Private bInValidSession As Boolean
     Private strPaidStatus As String = ""
@@ -19,9 +18,7 @@ Public Class frmPIN
         objIDVS = New IDVServices
 
         'Create the Logbook database if it doesn't exist
-        Dim strStatus As String
-        strStatus = ""
-        strStatus = objIDVS.CheckDB(False)
+        Dim strStatus As String = objIDVS.CheckDB(False)
         Select Case strStatus
             Case "FOUND"
                 'Everything is in place so far! Proceed with next task
@@ -254,7 +251,7 @@ Public Class frmPIN
         frmAddIdentity.Visible = False
 
         'Initialize new collection
-        colSum = New Collection
+        colPINSequence = New Collection
 
         'Clear all button status
 
@@ -581,15 +578,15 @@ Public Class frmPIN
         Dim intPIN As Integer
         Dim strIncomingPIN As String = ""
         Dim strResults As String = ""
-        If colSum.Count < 8 Then
+        If colPINSequence.Count < 8 Then
             MsgBox("8 or more numbers are required for a valid PIN.")
             SetupForm(True)
             Exit Sub
         End If
-        For Each intPIN In colSum
+        For Each intPIN In colPINSequence
             strIncomingPIN = strIncomingPIN & intPIN & "-"
         Next
-        colSum = Nothing
+        colPINSequence = Nothing
         strIncomingPIN = Strings.Left(strIncomingPIN, strIncomingPIN.Length - 1)
         If bPINSetupMode = True Then
             'PIN setup
@@ -682,20 +679,20 @@ Public Class frmPIN
 
     End Sub
     Private Sub UpdateCollection(strOp As String, intValue As Integer)
-        Dim sum As Integer = 1
-        Dim intThing As Integer
+        Dim intIndex As Integer = 1
+        Dim intButton As Integer
 
         Select Case strOp
             Case "add"
-                colSum.Add(intValue)
+                colPINSequence.Add(intValue)
 
             Case "drop"
-                For Each intThing In colSum
-                    If intThing = intValue Then
-                        colSum.Remove(sum)
+                For Each intButton In colPINSequence
+                    If intButton = intValue Then
+                        colPINSequence.Remove(intIndex)
                         Exit Sub
                     End If
-                    sum = sum + 1
+                    intIndex = intIndex + 1
                 Next
         End Select
     End Sub
@@ -742,27 +739,24 @@ Public Class frmPIN
     End Sub
     Private Function Encrypt(ByVal StringToEncrypt As String) As String
         Dim objSym As New Symmetric
-        Return objSym.EncodeSYM(StringToEncrypt, rsaKey)
+        Return objSym.EncodeSYM(StringToEncrypt, RSAKey)
     End Function
     Private Function Decrypt(ByVal StringToDecrypt As String) As String
         Dim objSym As New Symmetric
-        Return objSym.DecodeSYM(StringToDecrypt, rsaKey)
+        Return objSym.DecodeSYM(StringToDecrypt, RSAKey)
     End Function
 
-    Private Function ResetPIN(strUnencryptedPIN) As String
+    Private Function ResetPIN(strUnencryptedPIN As String) As String
 
         Dim strStatus As String
-        Dim strSQL As String
         Dim strResults As String
 
         strResults = "OK"
-        strSQL = "R_ID int identity(1,1) PRIMARY KEY, PIN nvarchar(150)"
         Dim strInsertion As String = ""
         Dim colLogins As Collection
 
         Dim objIDVS As New IDVServices
 
-        strStatus = ""
         strStatus = objIDVS.CheckDB(True)
         Select Case strStatus
             Case "FOUND"
@@ -789,7 +783,7 @@ Public Class frmPIN
                     objIDVS.DeleteRecord(strLoginsTableName, "R_ID >= 0")
                     'Change existing PIN for new one.. we've deleted the record so we can work with a fresh table for the new PIN.
                     'Update the PIN property of the main application so we can use it app-wide. It's the new one. The old one is history.
-                    strPIN = Encrypt(CStr(strUnencryptedPIN))
+                    strPIN = Encrypt(strUnencryptedPIN)
                     strInsertion = "INSERT INTO " & strLoginsTableName & "([PIN]) VALUES ('" & strPIN & "');"
                     Try
                         objIDVS.InsertRecord(strInsertion) 'Write Encrypted PIN to Logins Table.
@@ -803,7 +797,7 @@ Public Class frmPIN
                 Else
                     'Setup New PIN in an EMPTY PIN Table
                     'This is actually just saving a new PIN
-                    strPIN = Encrypt(CStr(strUnencryptedPIN)) 'save encrypted PIN to new loginstable
+                    strPIN = Encrypt(strUnencryptedPIN) 'save encrypted PIN to new loginstable
                     strInsertion = "INSERT INTO " & strLoginsTableName & "([PIN]) VALUES ('" & strPIN & "');"
                     Try
                         objIDVS.InsertRecord(strInsertion) 'Write Encrypted PIN to Logins Table.
@@ -822,7 +816,7 @@ Public Class frmPIN
                     Case "SUCCESS"
                         'Even though the table was just created, the insert method of new PIN will update it.
                         'So all we have to do here is prep the form for a new PIN.
-                        strPIN = Encrypt(CStr(strUnencryptedPIN)) 'save encrypted PIN to new loginstable
+                        strPIN = Encrypt(strUnencryptedPIN) 'save encrypted PIN to new loginstable
                         strInsertion = "INSERT INTO " & strLoginsTableName & "([PIN]) VALUES ('" & strPIN & "');"
                         Try
                             objIDVS.InsertRecord(strInsertion) 'Write Encrypted PIN to Logins Table.
