@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-Imports Microsoft
 Imports Microsoft.Win32
 Public Class frmIdentityManager
 
@@ -37,14 +35,12 @@ Public Class frmIdentityManager
 
         'Initialize variables
         Dim IDV As IDVServices
-        Dim Status As String = ""
 
         'Instantiate the IDV Service class
         IDV = New IDVServices
 
         'Create a string variable and save the result of calling CheckDB
-        Dim strResult As String = ""
-        strResult = IDV.CheckDB(True)
+        Dim strResult As String = IDV.CheckDB(True)
 
         'Inspect the result in a select case statement
         Select Case strResult
@@ -113,7 +109,6 @@ Public Class frmIdentityManager
         'the table and insert them into the identities List Box
         Dim IDV As New IDVServices
         Dim col As New Collection
-        Dim intItem As Integer = 0
 
         lblUIMessage.Text = ""
 
@@ -129,7 +124,7 @@ Public Class frmIdentityManager
         lstUserIDs.Items.Clear()
         col = IDV.GetFieldValues(strIdentitiesTableName, "UID", "AccountType='" & SqlText(strAccountType) & "'")
         For Each strUID In col
-            intItem = lstUserIDs.Items.Add(strUID.ToString)
+            lstUserIDs.Items.Add(strUID.ToString)
         Next
         lstUserIDs.Sorted = True
 
@@ -199,10 +194,9 @@ Public Class frmIdentityManager
         Dim col As Collection
         Dim IDV As New IDVServices
         col = IDV.GetDistinctRows(strIdentitiesTableName, "AccountType")
-        Dim intItem As Integer = 0
 
         For Each strItem As String In col
-            intItem = cboAccountType.Items.Add(strItem)
+            cboAccountType.Items.Add(strItem)
         Next
 
         IDV = Nothing
@@ -284,10 +278,8 @@ Public Class frmIdentityManager
 
         If cboAccountType.Text = "" Or lstUserIDs.Items.Count = 0 Then Exit Sub
 
-        Dim strUnUIMessage As String = ""
-        Dim strUnUIMessageAccountType As String = cboAccountType.Text
-        Dim strUnUIMessageType As String = ""
-        Dim strUnUIMessageUnUID As String = ""
+        Dim strAccountType As String = ""
+        Dim strUID As String = ""
         Dim intNewIndex As Integer = 0
 
         If Pin_Mismatch_Check() Then Exit Sub
@@ -295,12 +287,12 @@ Public Class frmIdentityManager
         'Instatiate new class instance
         Dim IDV As New IDVServices
 
-        strUnUIMessageType = cboAccountType.SelectedItem.ToString
+        strAccountType = cboAccountType.SelectedItem.ToString
 
         If Not IsNothing(lstUserIDs.SelectedItem) Then
-            strUnUIMessageUnUID = lstUserIDs.SelectedItem.ToString
+            strUID = lstUserIDs.SelectedItem.ToString
             Try
-                IDV.DeleteRecord(strIdentitiesTableName, "AccountType='" & SqlText(strUnUIMessageType) & "' AND UID='" & SqlText(strUnUIMessageUnUID) & "'")
+                IDV.DeleteRecord(strIdentitiesTableName, "AccountType='" & SqlText(strAccountType) & "' AND UID='" & SqlText(strUID) & "'")
             Catch ex As Exception
                 MsgBox("ERROR 1050" & vbCrLf & ex.ToString)
             End Try
@@ -318,7 +310,7 @@ Public Class frmIdentityManager
             Dim strItem As Object
 
             For Each strItem In cboAccountType.Items
-                If strItem.ToString = strUnUIMessageType Then
+                If strItem.ToString = strAccountType Then
                     cboAccountType.SelectedIndex = intNewIndex
                     Exit For
                 End If
@@ -405,7 +397,7 @@ Public Class frmIdentityManager
 
     Private Function Pin_Mismatch_Check() As Boolean
 
-        Dim strUpdatePIN As String = ""
+        Dim strSessionPIN As String = ""
         Dim strInternalPIN As String = ""
 
         'Code to verify that the PIN entered on the startup screen matches what was stored in the database
@@ -425,8 +417,8 @@ Public Class frmIdentityManager
         End Select
 
         'decrypt the PIN in the global variable
-        strUpdatePIN = Decrypt(strPIN)
-        If strInternalPIN <> strUpdatePIN Then
+        strSessionPIN = Decrypt(strPIN)
+        If strInternalPIN <> strSessionPIN Then
             MsgBox(Pin_Mismatch_Message & " The program will now exit.", , "PIN MISMATCH!")
             Application.Exit()
             Return True
@@ -504,13 +496,13 @@ Public Class frmIdentityManager
     End Function
 
     Private Function Encrypt(ByVal StringToEncrypt As String) As String
-        Dim SYMA As New Agent.Symmetric
-        Return SYMA.EncodeSYM(StringToEncrypt, RSAKey)
+        Dim objSym As New Agent.Symmetric
+        Return objSym.EncodeSYM(StringToEncrypt, RSAKey)
     End Function
 
     Private Function Decrypt(ByVal StringToDecrypt As String) As String
-        Dim SYMA As New Agent.Symmetric
-        Return SYMA.DecodeSYM(StringToDecrypt, RSAKey)
+        Dim objSym As New Agent.Symmetric
+        Return objSym.DecodeSYM(StringToDecrypt, RSAKey)
     End Function
 
     Private Sub btnEditView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditView.Click
