@@ -29,7 +29,7 @@ Partial Class frmAddIdentity
         Me.txtUID = New System.Windows.Forms.TextBox()
         Me.lblUID = New System.Windows.Forms.Label()
         Me.txtPassword = New System.Windows.Forms.TextBox()
-        Me.lblPassowrd = New System.Windows.Forms.Label()
+        Me.lblPassword = New System.Windows.Forms.Label()
         Me.btnSave = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.txtNotes = New System.Windows.Forms.TextBox()
@@ -98,17 +98,17 @@ Partial Class frmAddIdentity
                 "t type N/A.")
         Me.txtPassword.UseSystemPasswordChar = True
         '
-        'lblPassowrd
+        'lblPassword
         '
-        Me.lblPassowrd.AutoSize = True
-        Me.lblPassowrd.BackColor = System.Drawing.Color.Transparent
-        Me.lblPassowrd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblPassowrd.ForeColor = System.Drawing.SystemColors.Info
-        Me.lblPassowrd.Location = New System.Drawing.Point(9, 117)
-        Me.lblPassowrd.Name = "lblPassowrd"
-        Me.lblPassowrd.Size = New System.Drawing.Size(65, 13)
-        Me.lblPassowrd.TabIndex = 3
-        Me.lblPassowrd.Text = "Password:"
+        Me.lblPassword.AutoSize = True
+        Me.lblPassword.BackColor = System.Drawing.Color.Transparent
+        Me.lblPassword.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPassword.ForeColor = System.Drawing.SystemColors.Info
+        Me.lblPassword.Location = New System.Drawing.Point(9, 117)
+        Me.lblPassword.Name = "lblPassword"
+        Me.lblPassword.Size = New System.Drawing.Size(65, 13)
+        Me.lblPassword.TabIndex = 3
+        Me.lblPassword.Text = "Password:"
         '
         'btnSave
         '
@@ -284,7 +284,7 @@ Partial Class frmAddIdentity
         Me.Controls.Add(Me.btnSave)
         Me.Controls.Add(Me.txtPassword)
         Me.Controls.Add(Me.txtUID)
-        Me.Controls.Add(Me.lblPassowrd)
+        Me.Controls.Add(Me.lblPassword)
         Me.Controls.Add(Me.lblUID)
         Me.Controls.Add(Me.lblNotes)
         Me.Controls.Add(Me.lblURL)
@@ -303,7 +303,7 @@ Partial Class frmAddIdentity
     Friend WithEvents txtUID As System.Windows.Forms.TextBox
     Friend WithEvents lblUID As System.Windows.Forms.Label
     Friend WithEvents txtPassword As System.Windows.Forms.TextBox
-    Friend WithEvents lblPassowrd As System.Windows.Forms.Label
+    Friend WithEvents lblPassword As System.Windows.Forms.Label
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents txtNotes As System.Windows.Forms.TextBox

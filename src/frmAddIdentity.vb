@@ -1,20 +1,11 @@
-Imports System.Data.SqlServerCe
-Imports System.Data.DataView
-Imports IdentityVault.Agent
-
 Public Class frmAddIdentity
-    Dim strTableName As String = "Identities"
-    Dim rxKey As String = "YOUR_ENCRYPTION_KEY"
-
     Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
 
-        'Had to do this differently now - using Web Services
         Dim strURL As String = txtURL.Text
         Dim strUID As String = txtUID.Text
         Dim strPassword As String = txtPassword.Text
         Dim strNotes As String = txtNotes.Text
         Dim strAccountType As String = cboAccountType.Text
-        Dim strAccountTypeOLD As String = frmIdentityManager.cboAccountType.Text
         Dim strAddress As String = txtAddress.Text
 
         Dim strQuery As String = ""
@@ -23,7 +14,7 @@ Public Class frmAddIdentity
 
         If strNotes <> "" Then strNotes = Encrypt(strNotes)
         'Escape single apostrophes so the values stay inside their SQL literals.
-        strQuery = "INSERT INTO " & strTableName & "([URL],[UID],[Password],[Notes],[AccountType],[Address]) VALUES ('" & Replace(strURL, "'", "''") & "','" & Replace(strUID, "'", "''") & "','" & Encrypt(strPassword) & "','" & strNotes & "','" & Replace(strAccountType, "'", "''") & "','" & Replace(strAddress, "'", "''") & "');"
+        strQuery = "INSERT INTO " & strIdentitiesTableName & "([URL],[UID],[Password],[Notes],[AccountType],[Address]) VALUES ('" & Replace(strURL, "'", "''") & "','" & Replace(strUID, "'", "''") & "','" & Encrypt(strPassword) & "','" & strNotes & "','" & Replace(strAccountType, "'", "''") & "','" & Replace(strAddress, "'", "''") & "');"
         Dim objService As New IDVServices
         Try
             objService.InsertRecord(strQuery)
@@ -133,12 +124,11 @@ Public Class frmAddIdentity
         cboAccountType.Items.Add("FTP Sites")
         cboAccountType.Items.Add("ATM/Bank Accounts")
         cboAccountType.Items.Add("Credit Cards")
-        Dim aList As Collection = objService.GetDistinctRows(strTableName, "AccountType")
+        Dim aList As Collection = objService.GetDistinctRows(strIdentitiesTableName, "AccountType")
 
-        Dim SelectIndex As Integer = 0
         For Each strAccountType As String In aList
             If CheckAccountType(strAccountType) = False Then
-                SelectIndex = cboAccountType.Items.Add(strAccountType)
+                cboAccountType.Items.Add(strAccountType)
             End If
         Next
         objService = Nothing
@@ -153,11 +143,11 @@ Public Class frmAddIdentity
 
     Private Function Encrypt(StringToEncrypt As String) As String
         Dim objAgent As New IdentityVault.Agent.Symmetric
-        Return objAgent.EncodeSYM(StringToEncrypt, rsaKey)
+        Return objAgent.EncodeSYM(StringToEncrypt, RSAKey)
     End Function
     Private Function Decrypt(StringToDecrypt As String) As String
         Dim objAgent As New IdentityVault.Agent.Symmetric
-        Return objAgent.DecodeSYM(StringToDecrypt, rsaKey)
+        Return objAgent.DecodeSYM(StringToDecrypt, RSAKey)
     End Function
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
@@ -188,14 +178,14 @@ Public Class frmAddIdentity
                     lblUID.Text = "FTP Username:"
                 Case "ATM/Bank Accounts"
                     lblUID.Text = "ATM Card Number:"
-                    lblPassowrd.Text = "PIN or Passcode:"
+                    lblPassword.Text = "PIN or Passcode:"
                 Case "Credit Cards"
                     lblUID.Text = "Credit Card Number"
-                    lblPassowrd.Text = "Security Code (CVV Code)"
+                    lblPassword.Text = "Security Code (CVV Code)"
                     lblNotes.Text = "Name/address on card, notes, etc."
                 Case "Building Entry Codes"
                     lblUID.Text = "Building:"
-                    lblPassowrd.Text = "Entry Code:"
+                    lblPassword.Text = "Entry Code:"
                 Case "Misc Accounts"
                     lblUID.Text = "UserID:"
                     lblNotes.Text = "Account Details and Notes:"
