@@ -1,9 +1,8 @@
-Imports Microsoft.VisualBasic.Interaction
 Public Class IDPWGenerator
   Private mstrPW As String = ""
   Private mstrStatus As String = ""
 
-  Friend ReadOnly Property Password
+  Friend ReadOnly Property Password As String
     Get
       Return mstrPW
     End Get
@@ -32,7 +31,7 @@ Public Class IDPWGenerator
       While IsNumeric(Left(xGUID3, 1))
         xGUID3 = System.Guid.NewGuid().ToString()
       End While
-      xAlpha = (Left(xGUID3, 1)).toLower
+      xAlpha = Left(xGUID3, 1).ToLower
 
       While IsNumeric(Left(xGUID1, 1))
         xGUID1 = System.Guid.NewGuid().ToString().ToUpper()
@@ -46,13 +45,7 @@ Public Class IDPWGenerator
       xPW1 = Left(xPW1, intLength - 2)
       xdigit = Math.Min(xdigit, xPW1.Length)
 
-      xPW2 = ""
-
-      xString = ""
-      xright = ""
-      xleft = xPW1
- 
-      xleft = Left(xleft, xdigit)
+      xleft = Left(xPW1, xdigit)
 
       'add alpha char
       xleft = xleft + xAlpha
@@ -100,12 +93,9 @@ Public Class IDPWGenerator
 
   Private Function GetRandomDigit() As Integer
     Dim strRandom As String = ""
-    Dim x1 As Integer = 1
     Dim x As Integer
-    Dim z As String = ""
     Dim ss As String = ""
     Dim y As String = ""
-    Dim d As Decimal
 
     '76E28892-D8DC-4BAC-8D63-21AB98E92E58
     y = System.Guid.NewGuid().ToString()
@@ -121,8 +111,7 @@ Public Class IDPWGenerator
 
     strRandom = Right(ss, 1)
 
-    d = Convert.ToDecimal(strRandom)
-    Return Convert.ToInt32(d)
+    Return Convert.ToInt32(strRandom)
 
   End Function
 End Class
